@@ -463,14 +463,14 @@ Namespace ASP
             parameterContainer.Controls(13).RenderControl(__w)
             __w.Write(vbCrLf & "                <div id=""DivUserInfo"" style=""margin-top:3px;"">" & vbCrLf & "                    ")
             parameterContainer.Controls(14).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 0, 565, True)
+            Me.WriteUTF8ResourceString(__w, 0, 100, True)
             ' This shows UserRealName in proper case, falling back to UserName when the real name
             ' is blank or only spaces. IIf evaluates both arguments, so both session entries are
             ' read either way.
             __w.Write(StrConv(CStr(IIf(Me.Session("UserRealName").ToString().Trim().Length > 0, Me.Session("UserRealName"), Me.Session("UserName"))), VbStrConv.ProperCase))
             __w.Write("</span><br />" & vbCrLf & "                            <span class=""TextNormal"">" & vbCrLf & "                                ")
             __w.Write(StrConv(CStr(Me.Session("Designation")), VbStrConv.ProperCase))
-            Me.WriteUTF8ResourceString(__w, 565, 485, True)
+            Me.WriteUTF8ResourceString(__w, 100, 104, True)
             ' The same display name is written a second time after the resource slice; keep both
             ' expressions in step.
             __w.Write(StrConv(CStr(IIf(Me.Session("UserRealName").ToString().Trim().Length > 0, Me.Session("UserRealName"), Me.Session("UserName"))), VbStrConv.ProperCase))
@@ -484,7 +484,7 @@ Namespace ASP
             ' render time. They sit inside the update panel, so they refresh whenever the panel is
             ' re-rendered on an asynchronous postback.
             __w.Write(DateTime.Now.ToString("hh:mm tt", System.Globalization.CultureInfo.InvariantCulture))
-            Me.WriteUTF8ResourceString(__w, 1050, 511, True)
+            Me.WriteUTF8ResourceString(__w, 204, 117, True)
             parameterContainer.Controls(15).RenderControl(__w)
             __w.Write(vbCrLf & "            ")
         End Sub
@@ -644,7 +644,7 @@ Namespace ASP
             parameterContainer.Controls(0).RenderControl(__w)
             __w.Write(vbCrLf & "    ")
             parameterContainer.Controls(1).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 1561, 368, True)
+            Me.WriteUTF8ResourceString(__w, 321, 34, True)
             parameterContainer.Controls(2).RenderControl(__w)
             __w.Write(vbCrLf & "        ")
             parameterContainer.Controls(3).RenderControl(__w)
@@ -672,7 +672,7 @@ Namespace ASP
             parameterContainer.Controls(12).RenderControl(__w)
             __w.Write(vbCrLf & "            </ul>" & vbCrLf & "        </div>" & vbCrLf & "    </div>" & vbCrLf & "    <div id=""DivDashBoardInfo"" class=""LGShadow"">" & vbCrLf & "        ")
             parameterContainer.Controls(13).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 1929, 365, True)
+            Me.WriteUTF8ResourceString(__w, 355, 50, True)
             parameterContainer.Controls(14).RenderControl(__w)
             __w.Write(vbCrLf & "    </div>" & vbCrLf & "    <iframe id=""ReportViewIF"" style=""width: 700px; height: 600px; border: 0px; display: none"">" & vbCrLf & "    </iframe>" & vbCrLf & "    <input id=""hidoutCode"" type=""hidden"" />" & vbCrLf & "    <div id=""divLeftMenu"" data-out=""0"" style=""width: 20%; float: left"">" & vbCrLf & "        ")
             parameterContainer.Controls(15).RenderControl(__w)
@@ -690,7 +690,7 @@ Namespace ASP
             __w.Write(Global.AssemblyInfo.GetApplicationFooterNote())
             ' This slice opens the footer table. The counter list (child 19) renders inside its
             ' cell, and the closing tags are written just below.
-            Me.WriteUTF8ResourceString(__w, 2294, 542, True)
+            Me.WriteUTF8ResourceString(__w, 405, 189, True)
             parameterContainer.Controls(19).RenderControl(__w)
             __w.Write(vbCrLf & "                </td>" & vbCrLf & "            </tr>" & vbCrLf & "        </table>" & vbCrLf & "    </div>" & vbCrLf & "    ")
         End Sub
@@ -713,16 +713,16 @@ Namespace ASP
         ''' child order comes from 621 and 623.
         ''' </summary>
         Private Sub __Render__control1(ByVal __w As System.Web.UI.HtmlTextWriter, ByVal parameterContainer As System.Web.UI.Control)
-            ' This slice, 2836 to 3795, opens the document even though it lies after the panel and
+            ' This slice, 594 to 919, opens the document even though it lies after the panel and
             ' form slices in the resource.
-            Me.WriteUTF8ResourceString(__w, 2836, 959, False)
+            Me.WriteUTF8ResourceString(__w, 594, 325, False)
             ' The counter name lands inside a single-quoted script literal. A missing session
             ' value writes nothing, leaving an empty literal, so the length test fails and the
             ' label update is skipped.
             __w.Write(Me.Session("CACounterName"))
             __w.Write("'.length != 0) {" & vbCrLf & "                $('#lblCounterName').html('")
             __w.Write(Me.Session("CACounterName"))
-            Me.WriteUTF8ResourceString(__w, 3795, 326, True)
+            Me.WriteUTF8ResourceString(__w, 919, 43, True)
             ' If the session counter code is empty or differs from Countercode, the script calls
             ' loadCaCounter(). The counter label's onclick uses the same function.
             __w.Write(Me.Session("CACounterCode"))
@@ -732,7 +732,7 @@ Namespace ASP
             ' HoCode becomes the MHCODE parameter of the counter-loading request URL. An empty
             ' session value sends an empty MHCODE.
             __w.Write(Me.Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 4121, 46225, True)
+            Me.WriteUTF8ResourceString(__w, 962, 5177, True)
             parameterContainer.Controls(0).RenderControl(__w)
             __w.Write(vbCrLf & "</head>" & vbCrLf & "<body id='FullPage'>" & vbCrLf & "    ")
             parameterContainer.Controls(1).RenderControl(__w)
@@ -745,10 +745,20 @@ Namespace ASP
             ' Every WriteUTF8ResourceString call reads a slice of this one shared UTF-8 resource.
             ' The slices lie end to end in the order they appear in this class, not the order they
             ' are written to the response. Each offset is the previous offset plus its length: 0 +
-            ' 565 = 565, 565 + 485 = 1050, 1050 + 511 = 1561, and the last slice ends at 4121 +
-            ' 46225 = 50346. Changing one slice's length shifts every later offset.
+            ' 100 = 100, 100 + 104 = 204, 204 + 117 = 321, and the last slice ends at 962 +
+            ' 5177 = 6139. Changing one slice's length shifts every later offset.
             Me.SetStringResourcePointer(__stringResource, 0)
             Me.__BuildControlTree(Me)
         End Sub
+
+        ''' <summary>
+        ''' The base class joins its handlers with Handles clauses, so automatic event wiring is
+        ''' off; with it on, Page_Load would run twice.
+        ''' </summary>
+        Protected Overrides ReadOnly Property SupportAutoEvents() As Boolean
+            Get
+                Return False
+            End Get
+        End Property
     End Class
 End Namespace

@@ -1,0 +1,2 @@
+<%@ Page Language="C#" %>
+<%-- The Alerts control posts here to keep the session alive. --%>
