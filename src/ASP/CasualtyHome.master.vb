@@ -732,7 +732,7 @@ Namespace ASP
             ' HoCode becomes the MHCODE parameter of the counter-loading request URL. An empty
             ' session value sends an empty MHCODE.
             __w.Write(Me.Session("HoCode"))
-            Me.WriteUTF8ResourceString(__w, 962, 5177, True)
+            Me.WriteUTF8ResourceString(__w, 962, 5185, True)
             parameterContainer.Controls(0).RenderControl(__w)
             __w.Write(vbCrLf & "</head>" & vbCrLf & "<body id='FullPage'>" & vbCrLf & "    ")
             parameterContainer.Controls(1).RenderControl(__w)
@@ -746,7 +746,7 @@ Namespace ASP
             ' The slices lie end to end in the order they appear in this class, not the order they
             ' are written to the response. Each offset is the previous offset plus its length: 0 +
             ' 100 = 100, 100 + 104 = 204, 204 + 117 = 321, and the last slice ends at 962 +
-            ' 5177 = 6139. Changing one slice's length shifts every later offset.
+            ' 5185 = 6147. Changing one slice's length shifts every later offset.
             Me.SetStringResourcePointer(__stringResource, 0)
             Me.__BuildControlTree(Me)
         End Sub
