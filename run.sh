@@ -26,7 +26,7 @@ PGPASSWORD=casualty psql -q -h 127.0.0.1 -U casualty -d casualty -v ON_ERROR_STO
 
 dotnet build src/App.vbproj -nologo -v q
 
-pkill -f fastcgi-mono-server4 || true
+pkill -f fastcgi-mono-server4 && while pgrep -f fastcgi-mono-server4 >/dev/null; do sleep 0.5; done
 [ -f $RUN/nginx.pid ] && nginx -p $RUN -c nginx.conf -s stop 2>/dev/null || true
 mkdir -p $RUN
 cat > $RUN/nginx.conf <<CONF
@@ -52,10 +52,11 @@ CONF
 setsid nohup fastcgi-mono-server4 /applications=/:$ROOT/web /socket=tcp:127.0.0.1:9000 > $RUN/fastcgi.log 2>&1 < /dev/null &
 sleep 1
 nginx -p $RUN -c nginx.conf
-for i in $(seq 60); do
+for i in $(seq 30); do
     curl -sf -o /dev/null http://127.0.0.1:$PORT/stubs/SignIn.aspx && break
     sleep 2
 done
+curl -sf -o /dev/null http://127.0.0.1:$PORT/stubs/SignIn.aspx || { echo "The site does not answer: see $RUN/fastcgi.log" >&2; exit 1; }
 echo "Casualty site: sign in at http://127.0.0.1:$PORT/stubs/SignIn.aspx (user NURSE1, CLERK1 or TEMP1)"
 
 if [ "${1:-start}" = test ]; then
