@@ -26,8 +26,8 @@ PGPASSWORD=casualty psql -q -h 127.0.0.1 -U casualty -d casualty -v ON_ERROR_STO
 
 dotnet build src/App.vbproj -nologo -v q
 
-pkill -f fastcgi-mono-server4 && while pgrep -f fastcgi-mono-server4 >/dev/null; do sleep 0.5; done
-[ -f $RUN/nginx.pid ] && nginx -p $RUN -c nginx.conf -s stop 2>/dev/null || true
+site="fastcgi-mono-server4|nginx -p $RUN"
+pkill -f "$site" && while pgrep -f "$site" >/dev/null; do sleep 0.5; done
 mkdir -p $RUN
 cat > $RUN/nginx.conf <<CONF
 pid nginx.pid;
@@ -41,7 +41,7 @@ http {
         root $ROOT/web;
         location /Scripts/ { alias /usr/share/javascript/jquery/; }
         location / {
-            fastcgi_pass 127.0.0.1:9000;
+            fastcgi_pass unix:$RUN/fastcgi.sock;
             include /etc/nginx/fastcgi_params;
             fastcgi_param PATH_INFO "";
             fastcgi_param SCRIPT_FILENAME \$document_root\$fastcgi_script_name;
@@ -49,7 +49,9 @@ http {
     }
 }
 CONF
-setsid nohup fastcgi-mono-server4 /applications=/:$ROOT/web /socket=tcp:127.0.0.1:9000 > $RUN/fastcgi.log 2>&1 < /dev/null &
+rm -f $RUN/fastcgi.sock
+# umask 0: nginx's workers, which are not root, write to the socket.
+(umask 0; setsid nohup fastcgi-mono-server4 /applications=/:$ROOT/web /socket=unix:$RUN/fastcgi.sock > $RUN/fastcgi.log 2>&1 < /dev/null &)
 sleep 1
 nginx -p $RUN -c nginx.conf
 for i in $(seq 30); do
