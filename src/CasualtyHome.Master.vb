@@ -179,7 +179,7 @@ Public Class Casualty_CasualtyHome
             If objHospSetDto.HideDrHomePageData = "Y" Then
                 hidHideHome.Value = objHospSetDto.HideDrHomePageData
             Else
-                If objHospDto.HospitalAddress1.Trim.Length > 0 Then
+                If strHospitalAddress.Length > 0 Then
                     lblHospitalAddress.InnerText = strHospitalAddress
                 End If
             End If
@@ -317,6 +317,7 @@ Public Class Casualty_CasualtyHome
             Next
             If objmenugroup > 0 Then
                 strMenuItem.AppendLine("</article>")
+                strMenuItem.AppendLine("</div>")
             End If
 
             If dtMenu.Rows.Count > 0 Then
