@@ -403,9 +403,8 @@ Namespace ASP
 
         <System.Diagnostics.DebuggerNonUserCode()> _
         Private Sub __BuildControl__control2(ByVal __ctrl As System.Web.UI.Control)
-            Dim homeMenu As System.Web.UI.HtmlControls.HtmlGenericControl = Me.__BuildControldivHomeMenu()
             Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
-            __parser.AddParsedSubObject(homeMenu)
+            __parser.AddParsedSubObject(Me.__BuildControldivHomeMenu())
             __parser.AddParsedSubObject(Me.__BuildControlhdnIpPageFirstTimeLoad())
             __parser.AddParsedSubObject(Me.__BuildControlhdnDocSelAll())
             __parser.AddParsedSubObject(Me.__BuildControllblCounterName())
@@ -607,9 +606,8 @@ Namespace ASP
             ' The script manager is the form's first child so it comes before the update panel. An
             ' UpdatePanel needs a ScriptManager on the page, and the ScriptManager must sit inside
             ' a server form.
-            Dim scriptManager As System.Web.UI.ScriptManager = Me.__BuildControlScriptManager_Master1()
             Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
-            __parser.AddParsedSubObject(scriptManager)
+            __parser.AddParsedSubObject(Me.__BuildControlScriptManager_Master1())
             __parser.AddParsedSubObject(Me.__BuildControlalert1())
             __parser.AddParsedSubObject(Me.__BuildControlhdnIdleTime())
             __parser.AddParsedSubObject(Me.__BuildControlhidHideHome())
@@ -699,11 +697,9 @@ Namespace ASP
         Private Sub __BuildControlTree(ByVal __ctrl As casualty_casualtyhome_master)
             ' The head placeholder is child 0 and the form is child 1; __Render__control1 depends
             ' on that order.
-            Dim head As System.Web.UI.WebControls.ContentPlaceHolder = Me.__BuildControlMasterhead()
             Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
-            __parser.AddParsedSubObject(head)
-            Dim form As System.Web.UI.HtmlControls.HtmlForm = Me.__BuildControlform1()
-            __parser.AddParsedSubObject(form)
+            __parser.AddParsedSubObject(Me.__BuildControlMasterhead())
+            __parser.AddParsedSubObject(Me.__BuildControlform1())
             __ctrl.SetRenderMethodDelegate(New System.Web.UI.RenderMethod(AddressOf Me.__Render__control1))
         End Sub
 
