@@ -27,7 +27,7 @@ Namespace ASP
                 __initialized = True
             End If
             ' These are the two regions content pages can fill. Their templates are looked up by
-            ' ID at 54 and 490.
+            ' ID in __BuildControlMasterhead and __BuildControlDoctorContentPlaceHolder.
             Me.ContentPlaceHolders.Add("masterhead")
             Me.ContentPlaceHolders.Add("doctorcontentplaceholder")
         End Sub
@@ -632,7 +632,7 @@ Namespace ASP
         End Function
 
         ''' <summary>
-        ''' This uses the same positional rule as the panel, following the add order at 543 to 562.
+        ''' This uses the same positional rule as the panel, following the add order in __BuildControlform1.
         ''' 0 is the script manager, 2 to 5 are the hidden fields, 6 to 8 are the hospital and
         ''' module headings, 9 to 12 are the menu items, 13 is the update panel, 17 is the doctor
         ''' placeholder and 19 is the counter list.
@@ -706,7 +706,7 @@ Namespace ASP
         ''' <summary>
         ''' This renders the whole document: the opening markup with session values embedded in
         ''' script, then the head placeholder (child 0), then the form (child 1) inside body. The
-        ''' child order comes from 621 and 623.
+        ''' child order comes from __BuildControlTree.
         ''' </summary>
         Private Sub __Render__control1(ByVal __w As System.Web.UI.HtmlTextWriter, ByVal parameterContainer As System.Web.UI.Control)
             ' This slice, 594 to 919, opens the document even though it lies after the panel and
