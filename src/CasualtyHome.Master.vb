@@ -113,7 +113,7 @@ Public Class Casualty_CasualtyHome
 
         Try
             objHospDto = objHospitalBLL.Retrieve(objCriteria)(0)
-            CType(alert1, Alerts).PingInterval = objHospDto.UserLoginValidityIntervel
+            alert1.PingInterval = objHospDto.UserLoginValidityIntervel
             Dim strHospitalAddress As String = ""
             If objHospDto.CentralHospital = False Then
                 lblHospital.InnerText = objHospDto.HospitalName
@@ -329,7 +329,7 @@ Public Class Casualty_CasualtyHome
                 divHomeMenu.Visible = False
             End If
 
-            CType(Me.ToolBar1, UIComponents_ToolBar).ToolButtonList = toolBtnCollection
+            Me.ToolBar1.ToolButtonList = toolBtnCollection
 
             blnReturn = True
         Catch ex As Exception
